@@ -14,7 +14,7 @@ Public Class ClassActivation
         i1 = Convert.ToInt32(v1, 16)
         i2 = Convert.ToInt32(v2, 16)
         Dim strMod = str(i2) & str(i1) & str
-        Using md5 = MD5.Create
+        Using md5 = System.Security.Cryptography.MD5.Create
             Dim bHash = md5.ComputeHash(Encoding.UTF8.GetBytes(strMod))
             Dim sb As New StringBuilder
             Dim i As Integer

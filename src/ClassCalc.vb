@@ -8,7 +8,7 @@ Imports System.Data.SQLite
 ''' </summary>
 Public Class ClassCalc
 
-    Private con As New SQLiteConnection("Data Source=Data\soildata.db3")
+    Private con As New SQLiteConnection("Data Source=Data/soildata.db3")
 
     Public TWP, RGE As Integer
     Public MER As String

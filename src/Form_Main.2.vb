@@ -26,7 +26,7 @@ Partial Public Class Form_Main
     ''' The relative path resolves against the process working directory, so the Data folder must be
     ''' found there.
     ''' </summary>
-    Private con As New SQLiteConnection("Data Source=Data\soildata.db3")
+    Private con As New SQLiteConnection("Data Source=Data/soildata.db3")
 
     Public Sub New()
         InitializeComponent()
