@@ -1,4 +1,19 @@
+Imports System.IO
+
 Public Class HelpTests
+    <Fact>
+    Public Sub HelpPageIsAnMhtmlPageInTheOutputFolder()
+        ' Form_Main.InitHelpPage navigates to this path; Mono has no browser engine to report it back.
+        Dim page = File.ReadAllText(Environment.CurrentDirectory + "/Help/SECalcHelp.mht")
+        Dim boundary = Text.RegularExpressions.Regex.Match(page, "Content-Type: multipart/related; boundary=""([^""]+)""").Groups(1).Value
+        Assert.NotEqual("", boundary)
+        Dim parts = page.Split({"--" & boundary}, StringSplitOptions.None)
+        Assert.Equal(3, parts.Length)
+        Assert.Contains("Content-Type: text/html", parts(1))
+        Assert.Contains("</html>", parts(1))
+        Assert.StartsWith("--", parts(2))
+    End Sub
+
     <Fact>
     Public Sub AboutButtonOpensFormAbout()
         Using f = LoadMainForm()
