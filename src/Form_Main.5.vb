@@ -240,7 +240,7 @@ Partial Public Class Form_Main
         fd.Title = "Save CSV File"
         ' The dialog starts in the configured output folder under the application directory.
         ' RestoreDirectory puts the process's current directory back after the dialog closes.
-        fd.InitialDirectory = My.Application.Info.DirectoryPath & "\" & My.Settings.dfOutputDir
+        fd.InitialDirectory = My.Application.Info.DirectoryPath & "/" & My.Settings.dfOutputDir
         fd.Filter = "CSV file (*.csv)|*.csv"
         fd.FilterIndex = 1
         fd.RestoreDirectory = True
@@ -271,7 +271,7 @@ Partial Public Class Form_Main
         Dim fd As New SaveFileDialog()
 
         fd.Title = "Save TXT File"
-        fd.InitialDirectory = My.Application.Info.DirectoryPath & "\" & My.Settings.dfOutputDir
+        fd.InitialDirectory = My.Application.Info.DirectoryPath & "/" & My.Settings.dfOutputDir
         fd.DefaultExt = "*.txt"
         fd.Filter = "TXT Files|*.txt"
         fd.FilterIndex = 1

@@ -3,7 +3,7 @@ Public Class Form_Upload
         Dim ofd As New OpenFileDialog
 
         ofd.Title = "Open Data File"
-        ofd.InitialDirectory = My.Application.Info.DirectoryPath + "\" +
+        ofd.InitialDirectory = My.Application.Info.DirectoryPath + "/" +
                 My.Settings.dfInputDir
         ofd.Filter = "All files (*.*)|*.*"
         ofd.FilterIndex = 1
