@@ -2,8 +2,4 @@ Public Class Form_About
     Private Sub Form_About_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Label_Version.Text = "Version " & My.Settings.version
     End Sub
-
-    Private Sub Button_OK_Click(sender As Object, e As EventArgs) Handles Button_OK.Click
-        Me.Close()
-    End Sub
 End Class
