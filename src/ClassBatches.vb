@@ -91,7 +91,7 @@ Public Class ClassBatches
     Public Function ReadBatchRecords(fileName As String, frmt As String) As String
         Dim ErrMsg = ""
 
-        Dim srFile As StreamReader
+        Dim srFile As StreamReader = Nothing
         Dim str As String
         Dim strarry() As String
         Dim strsplit() As Char = {","}
@@ -100,7 +100,7 @@ Public Class ClassBatches
             srFile = New StreamReader(fileName)
             str = srFile.ReadLine()
             dtblBatch.Clear()
-            Do
+            Do Until str Is Nothing
                 If Left(str, 1) = "#" Then
                     str = srFile.ReadLine()
                 Else
@@ -144,10 +144,11 @@ Public Class ClassBatches
 
                     str = srFile.ReadLine()
                 End If
-            Loop Until str Is Nothing
-            srFile.Close()
+            Loop
         Catch ex As Exception
             ErrMsg = ex.Message
+        Finally
+            If srFile IsNot Nothing Then srFile.Close()
         End Try
         Return ErrMsg
     End Function

@@ -162,10 +162,10 @@ Public Class ClassCalc
             cmd.CommandText = "SELECT LengthLimitFt || ' feet - ' || LengthLimitM || ' meters' FROM CValuesMulch WHERE MulchType=@MulchType AND MulchRate=@MulchRate AND LandSlope=@LandSlope "
             CVLengthLimit = cmd.ExecuteScalar()
 
-            con.Close()
-
         Catch ex As Exception
             sError = ex.Message
+        Finally
+            con.Close()
         End Try
 
 
@@ -571,12 +571,12 @@ Public Class ClassCalc
 
             End If
 
-            con.Close()
-
         Catch ex As Exception
             CValue = -1
 
             sError = ex.Message
+        Finally
+            con.Close()
         End Try
 
         Return sError
@@ -749,6 +749,7 @@ Public Class ClassCalc
         Dim dValueCover1, dValueCover2 As Integer
         Dim c1, c2 As Double
         Dim nDigits As Integer
+        Dim reader As SQLiteDataReader = Nothing
 
         Try
 
@@ -765,7 +766,7 @@ Public Class ClassCalc
             cmd.Parameters.Add(New SQLiteParameter("@RangeId", rgID))
 
             cmd.CommandText = "SELECT RangeId, CanopyMax, CanopyMin, DuffMax, DuffMin, C1, C2, NDigits FROM CValuesUndForestLand WHERE RangeId=@RangeId "
-            Dim reader As SQLiteDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
 
             ' With several rows for one RangeId, the last one read wins.
             Do While reader.Read()
@@ -777,9 +778,6 @@ Public Class ClassCalc
                 c2 = reader.Item(6)
                 nDigits = reader.Item(7)
             Loop
-
-            reader.Close()
-            con.Close()
 
             Dim v As Double = 0.4
             Dim w As Double = 0.6
@@ -794,6 +792,9 @@ Public Class ClassCalc
 
         Catch ex As Exception
             sError = ex.Message
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            con.Close()
         End Try
 
 
@@ -918,10 +919,10 @@ Public Class ClassCalc
             cmd.Parameters.Add(New SQLiteParameter("@WeedCover", CVWeedCover))
             CValue = cmd.ExecuteScalar()
 
-            con.Close()
-
         Catch ex As Exception
             sError = ex.Message
+        Finally
+            con.Close()
         End Try
 
 
@@ -1756,23 +1757,23 @@ Public Class ClassCalc
         Dim m_dataSlopeRIII(,) As Double =
             {{0.04, 0.04, 0.04, 0.04, 0.04, 0.04, 0.05, 0.05, 0.05, 0.05, 0.05, 0.05},
                  {0.06, 0.07, 0.08, 0.08, 0.08, 0.09, 0.1, 0.1, 0.11, 0.12, 0.12, 0.12},
-                 {0.07, 0.09, 0.11, 0.14, 0.14, 0.17, 0.19, 0.2, 0.23, 0.24, 0.26, 0.27},
-                 {0.1, 0.14, 0.18, 0.26, 0.26, 0.34, 0.4, 0.44, 0.52, 0.58, 0.64, 0.69},
-                 {0.11, 0.17, 0.24, 0.37, 0.37, 0.52, 0.63, 0.72, 0.87, 1, 1.11, 1.22},
-                 {0.13, 0.21, 0.3, 0.49, 0.49, 0.7, 0.87, 1.02, 1.26, 1.47, 1.65, 1.82},
-                 {0.14, 0.24, 0.36, 0.61, 0.61, 0.91, 1.14, 1.35, 1.7, 2, 2.28, 2.53},
-                 {0.16, 0.27, 0.42, 0.72, 0.72, 1.1, 1.41, 1.67, 2.14, 2.54, 2.91, 3.25},
-                 {0.19, 0.34, 0.53, 0.96, 0.96, 1.5, 1.96, 2.36, 3.07, 3.7, 4.28, 4.82},
-                 {0.21, 0.4, 0.64, 1.19, 1.19, 1.92, 2.53, 3.08, 4.06, 4.94, 5.75, 6.52},
-                 {0.27, 0.52, 0.85, 1.63, 1.63, 2.66, 3.54, 4.33, 5.77, 7.07, 8.28, 9.42},
-                 {0.32, 0.62, 1.02, 1.98, 1.98, 3.28, 4.4, 5.42, 7.27, 8.95, 10.52, 12.01},
-                 {0.36, 0.71, 1.19, 2.34, 2.34, 3.9, 5.26, 6.51, 8.79, 10.87, 12.81, 14.66},
-                 {0.45, 0.9, 1.52, 3.05, 3.05, 5.17, 7.03, 8.75, 11.92, 14.84, 17.58, 20.2},
-                 {0.54, 1.11, 1.91, 3.9, 3.9, 6.7, 9.19, 11.5, 15.78, 19.75, 23.51, 27.1},
-                 {0.64, 1.32, 2.29, 4.73, 4.73, 8.2, 11.32, 14.22, 19.62, 24.65, 29.43, 34.02},
-                 {0.81, 1.7, 2.99, 6.29, 6.29, 11.04, 15.35, 19.38, 26.94, 34.03, 40.79, 47.3},
-                 {0.96, 2.04, 3.62, 7.7, 7.7, 13.62, 19.02, 24.11, 33.67, 42.67, 51.29, 59.6},
-                 {1.09, 2.35, 4.17, 8.94, 8.94, 15.92, 22.3, 28.33, 39.7, 50.43, 60.72, 70.66}}
+                 {0.07, 0.09, 0.11, 0.12, 0.14, 0.17, 0.19, 0.2, 0.23, 0.24, 0.26, 0.27},
+                 {0.1, 0.14, 0.18, 0.21, 0.26, 0.34, 0.4, 0.44, 0.52, 0.58, 0.64, 0.69},
+                 {0.11, 0.17, 0.24, 0.29, 0.37, 0.52, 0.63, 0.72, 0.87, 1, 1.11, 1.22},
+                 {0.13, 0.21, 0.3, 0.37, 0.49, 0.7, 0.87, 1.02, 1.26, 1.47, 1.65, 1.82},
+                 {0.14, 0.24, 0.36, 0.45, 0.61, 0.91, 1.14, 1.35, 1.7, 2, 2.28, 2.53},
+                 {0.16, 0.27, 0.42, 0.53, 0.72, 1.1, 1.41, 1.67, 2.14, 2.54, 2.91, 3.25},
+                 {0.19, 0.34, 0.53, 0.69, 0.96, 1.5, 1.96, 2.36, 3.07, 3.7, 4.28, 4.82},
+                 {0.21, 0.4, 0.64, 0.84, 1.19, 1.92, 2.53, 3.08, 4.06, 4.94, 5.75, 6.52},
+                 {0.27, 0.52, 0.85, 1.13, 1.63, 2.66, 3.54, 4.33, 5.77, 7.07, 8.28, 9.42},
+                 {0.32, 0.62, 1.02, 1.37, 1.98, 3.28, 4.4, 5.42, 7.27, 8.95, 10.52, 12.01},
+                 {0.36, 0.71, 1.19, 1.6, 2.34, 3.9, 5.26, 6.51, 8.79, 10.87, 12.81, 14.66},
+                 {0.45, 0.9, 1.52, 2.07, 3.05, 5.17, 7.03, 8.75, 11.92, 14.84, 17.58, 20.2},
+                 {0.54, 1.11, 1.91, 2.62, 3.9, 6.7, 9.19, 11.5, 15.78, 19.75, 23.51, 27.1},
+                 {0.64, 1.32, 2.29, 3.16, 4.73, 8.2, 11.32, 14.22, 19.62, 24.65, 29.43, 34.02},
+                 {0.81, 1.7, 2.99, 4.16, 6.29, 11.04, 15.35, 19.38, 26.94, 34.03, 40.79, 47.3},
+                 {0.96, 2.04, 3.62, 5.06, 7.7, 13.62, 19.02, 24.11, 33.67, 42.67, 51.29, 59.6},
+                 {1.09, 2.35, 4.17, 5.84, 8.94, 15.92, 22.3, 28.33, 39.7, 50.43, 60.72, 70.66}}
 
         ' Same layout, used for SlopeRillRatio 3.
         Dim m_dataSlopeRN(,) As Double =

@@ -597,8 +597,8 @@ Partial Public Class Form_Main
         row = dtblTextureClasses.NewRow
         row("ValueID") = "11"
         row("DisplayID") = "Sand"
-        row("OMLT2") = 0.001
-        row("OMGT2") = 0.003
+        row("OMLT2") = 0.003
+        row("OMGT2") = 0.001
         row("OMAVG") = 0.001
         dtblTextureClasses.Rows.Add(row)
 

@@ -38,6 +38,13 @@ Partial Public Class Form_Main
             Else
                 Dim ret As String
                 ret = calc.GetCValueConstrMulch()
+                If ret <> "" Then
+                    MsgBox(ret)
+                    calc.CValue = 0
+                    TextBox_CValueConstrMulch.Text = ""
+                    TextBox_LengthLimitConstrMulch.Text = ""
+                    Exit Sub
+                End If
                 ' Both outputs are read from calc after the lookup, which sets CValue and
                 ' CVLengthLimit.
                 TextBox_CValueConstrMulch.Text = CStr(calc.CValue)

@@ -1,3 +1,6 @@
+Imports System.Data.SQLite
+Imports System.IO
+
 Public Class DatabaseTests
     Private Shared Sub RefreshRValueAB(f As Form_Main, twp As String, winterAdj As Boolean)
         f.RadioButton_RValueAB.Checked = True
@@ -85,6 +88,38 @@ Public Class DatabaseTests
             Assert.Equal("1", f.TextBox_CValueConstrMulch.Text)
             Assert.Equal("- feet - - meters", f.TextBox_LengthLimitConstrMulch.Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFailedLookupStillClosesTheConnection()
+        ' A copy of the database where forest C1 is NULL and three C tables are missing
+        Dim dir = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)
+        Directory.CreateDirectory(Path.Combine(dir, "Data"))
+        File.Copy("Data/soildata.db3", Path.Combine(dir, "Data/soildata.db3"))
+        Using db As New SQLiteConnection("Data Source=" & Path.Combine(dir, "Data/soildata.db3"))
+            db.Open()
+            Using cmd = db.CreateCommand
+                cmd.CommandText = "UPDATE CValuesUndForestLand SET C1 = NULL; DROP TABLE CValuesPermPasture; " _
+                    & "DROP TABLE CValuesMechPrep; DROP TABLE CValuesMulch"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim workDir = Environment.CurrentDirectory
+        Environment.CurrentDirectory = dir
+        Try
+            Dim calc As New ClassCalc With {.TWP = 1, .RGE = 1, .MER = "W4", .CVTypeOfMulch = "none", .CVSlopePercent = "0"}
+            calc.InitCLandSlopePercentTable("none")
+            Dim lookups As Func(Of String)() = {Function() calc.GetCValueForest(90, 95, 1),
+                AddressOf calc.GetCValuePermPasture, AddressOf calc.GetCValueMechPrep, AddressOf calc.GetCValueConstrMulch}
+            For Each lookup In lookups
+                Assert.NotEqual("", lookup())
+                Assert.Equal("", calc.GetRValueAB())
+                Assert.Equal(520.0, calc.RValue)
+            Next
+        Finally
+            Environment.CurrentDirectory = workDir
+            Directory.Delete(dir, True)
+        End Try
     End Sub
 
     Private Shared Function IrregularSlopeLS(upper As Double, lower As Double) As Double

@@ -10,6 +10,10 @@ Public Class SingleSiteTests
             Assert.Equal("0.045", f.TextBox_KValue2.Text)
             f.ComboBox_PctOM.SelectedValue = "3"
             Assert.Equal("0.04", f.TextBox_KValue2.Text)
+            ' Sand: less organic matter gives the higher K
+            f.ComboBox_TextureClass.SelectedValue = "11"
+            f.ComboBox_PctOM.SelectedValue = "1"
+            Assert.Equal("0.003", f.TextBox_KValue2.Text)
         End Using
     End Sub
 
@@ -42,6 +46,11 @@ Public Class SingleSiteTests
             f.ComboBox_RillRatio.SelectedValue = "1"
             f.Button_LSCalc.PerformClick()
             Assert.Equal("0.592", f.TextBox_LSValue2.Text)
+            ' High ratio, 20 m lies halfway between the 15 m and 25 m columns: (0.84 + 1.19) / 2
+            f.NumericUpDown_SlopeSteepness.Value = 10
+            f.ComboBox_RillRatio.SelectedValue = "2"
+            f.Button_LSCalc.PerformClick()
+            Assert.Equal("1.015", f.TextBox_LSValue2.Text)
         End Using
     End Sub
 
