@@ -1635,7 +1635,6 @@ Public Class ClassCalc
                 Dim l = 2 * SlopeBetta
                 SlopeM = l / (1 + l)
             Case 3
-                Dim l = 0.5
                 SlopeM = 0.5
         End Select
 
@@ -1969,10 +1968,6 @@ Public Class ClassCalc
             0.02, 0.06, 0.1, 0.15, 0.2, 0.25,
             0.3, 0.35, 0.4, 0.45, 0.5, 0.55, 0.6, 0.64, 0.7,
             0.75, 0.8, 0.85, 0.9}
-        Dim sl_min As Double = 0.2
-        Dim sl_max As Double = 60
-        Dim m_min As Double = 0.02
-        Dim m_max As Double = 0.9
 
         Try
             con.Open()
