@@ -1,6 +1,3 @@
-Imports System.ComponentModel
-Imports System.IO
-
 Partial Public Class Form_Main
     Inherits Form
 

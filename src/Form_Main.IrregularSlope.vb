@@ -67,13 +67,13 @@ Partial Public Class Form_Main
         NumericUpDown_SlopeSteepness5.Visible = False
     End Sub
 
-    Private Sub ShowLSIrregSlopeControls(ByVal nOfSegmants As Integer)
+    Private Sub ShowLSIrregSlopeControls(ByVal nOfSegments As Integer)
         ' Everything above segment 2 is hidden first, so lowering the count also hides the higher
         ' segments. Segments 1 and 2 are never touched here. A count of 2, or any other value,
         ' leaves only those two shown.
         HideLSIrregSlopeControls()
 
-        Select Case nOfSegmants
+        Select Case nOfSegments
             Case 3
                 Label_Segment3.Visible = True
                 Label_Steepness3.Visible = True

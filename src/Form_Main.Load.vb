@@ -1,5 +1,3 @@
-Imports System.Data
-Imports System.IO
 Partial Public Class Form_Main
     Inherits System.Windows.Forms.Form
 
